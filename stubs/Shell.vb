@@ -1,0 +1,42 @@
+' Stand-in for the Windows shell's Shell.Application, which the program reaches by
+' CreateObject("Shell.Application") to open Explorer and a file's property sheet. No shell window
+' can be shown here, so it prints the verb and the path that it was asked for and does nothing else.
+Imports System.Runtime.InteropServices
+
+<ProgId("Shell.Application")>
+Public Class ShellApplication
+    ''' <summary>
+    ''' Explorer on the folder.
+    ''' </summary>
+    Public Sub Explore(vDir As Object)
+        Console.WriteLine("Shell.Application: Explore " & vDir)
+    End Sub
+
+    Public Function [NameSpace](vDir As Object) As ShellFolder
+        Return New ShellFolder(CStr(vDir))
+    End Function
+End Class
+
+Public Class ShellFolder
+    Private ReadOnly mstrFolder As String
+
+    Public Sub New(strFolder As String)
+        mstrFolder = strFolder
+    End Sub
+
+    Public Function ParseName(bName As String) As ShellFolderItem
+        Return New ShellFolderItem(Path.Combine(mstrFolder, bName))
+    End Function
+End Class
+
+Public Class ShellFolderItem
+    Private ReadOnly mstrPath As String
+
+    Public Sub New(strPath As String)
+        mstrPath = strPath
+    End Sub
+
+    Public Sub InvokeVerb(vVerb As Object)
+        Console.WriteLine("Shell.Application: " & CStr(vVerb) & " " & mstrPath)
+    End Sub
+End Class
