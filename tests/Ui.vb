@@ -50,6 +50,27 @@ Friend Module Ui
         Application.DoEvents()
     End Function
 
+    ''' <summary>
+    ''' Answers each modal window (message box or dialog) that objAction shows with objAnswer, and
+    ''' returns their texts: a message box's message, or another window's title.
+    ''' </summary>
+    Public Function Answer(objAnswer As DialogResult, objAction As Action) As List(Of String)
+        Dim lstTexts As New List(Of String)
+        Using tmrAnswer As New Windows.Forms.Timer With {.Interval = 50}
+            AddHandler tmrAnswer.Tick, Sub()
+                                           For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                               If frm.Modal = False OrElse frm.DialogResult <> DialogResult.None Then Continue For
+                                               Dim fldText As FieldInfo = frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                               lstTexts.Add(If(fldText Is Nothing, frm.Text, CStr(fldText.GetValue(frm))))
+                                               frm.DialogResult = objAnswer
+                                           Next
+                                       End Sub
+            tmrAnswer.Start()
+            objAction()
+        End Using
+        Return lstTexts
+    End Function
+
     Public Function NewFolder() As String
         NewFolder = Path.Combine(Path.GetTempPath(), "velmeLioTest", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(NewFolder)
