@@ -407,14 +407,14 @@ Public Class frmPropertyChange
         ' Only the first failing check produces a message.
         If ChkFileProperty.Checked = False And ChkFileDate.Checked = False Then
             strMsg = "変更条件が未設定です."
+        ElseIf TxtExtend.Text.Length = 0 Then
+            strMsg = "拡張子が未設定です."
         ElseIf rdoDateInput.Checked Then
             If basComm.pIsDate(TxtYMDCreate.Text, True) = False Then
                 strMsg = "作成日が日付形式として無効です."
             ElseIf basComm.pIsDate(TxtYMDUpDate.Text, True) = False Then
                 strMsg = "更新日が日付形式として無効です."
             End If
-        ElseIf TxtExtend.Text.Length = 0 Then
-            strMsg = "拡張子が未設定です."
         End If
 
         If strMsg.Length > 0 Then
