@@ -539,9 +539,9 @@ Public Class frmFileList
                 Case COL_作成日, COL_変更日
                     objColumn.Width = g.MeasureString(s, Me.Font).Width * 2
                 Case COL_FILEFULL
-                    ' The column must stay: RowEnter, the context menu items and SaveData all read
-                    ' the full path from it.
-                    objColumn.Width = 0
+                    ' The column must stay, hidden: RowEnter, the context menu items and SaveData all
+                    ' read the full path from it.
+                    objColumn.Visible = False
                     objGrid.Columns(objColumn.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft        '対象のセル内の文字列の表示位置
                 Case Else
                     objGrid.Columns(objColumn.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft        '対象のセル内の文字列の表示位置
@@ -808,6 +808,8 @@ Public Class frmFileList
                         GoTo NextRow
                     End If
                 End If
+                '読取専用を強制的に処理する場合は,属性を解除してから書き込む(下で元に戻す)
+                If bolReadOnlyCheck = True Then basComm.pRetVal = pFile2SetNotReadOnly(strFilePathName)
 
                 ' The dates are read before the write because the property write changes the
                 ' file's dates. They are put back after the write returns, whether it succeeded or

@@ -88,6 +88,8 @@ Namespace DSOFile
         Public Sub Save()
             If mobjProps Is Nothing Then Throw New InvalidOperationException("No document is open.")
             If mbolReadOnly Then Throw New IOException("The document was opened read-only.")
+            ' Windows refuses to write a file with the read-only attribute; Mono run as root would not.
+            If New FileInfo(mstrFile).IsReadOnly Then Throw New UnauthorizedAccessException("Access to the path """ & mstrFile & """ is denied.")
             Dim bytOut As Byte()
             Dim bytIn As Byte() = File.ReadAllBytes(mstrFile)
             Using objIn As New MemoryStream(bytIn), objOut As New MemoryStream
