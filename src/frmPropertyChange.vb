@@ -183,7 +183,7 @@ Public Class frmPropertyChange
 
     Private Sub LstFolder_DragDrop(by As Object, e As DragEventArgs) Handles LstFolder.DragDrop
         Dim strFolder() As String = e.Data.GetData(DataFormats.FileDrop)
-        Dim fileAttr As IO.FileAttributes = IO.File.GetAttributes("C:\")
+        Dim fileAttr As IO.FileAttributes
         Dim strErrMsg As String = "ファイルは追加できません."
         Dim intErrCount As Integer = 0
         Application.DoEvents()
