@@ -539,8 +539,8 @@ Public Class frmFileList
                 Case COL_作成日, COL_変更日
                     objColumn.Width = g.MeasureString(s, Me.Font).Width * 2
                 Case COL_FILEFULL
-                    ' The column must stay, hidden: RowEnter, the context menu items and SaveData all
-                    ' read the full path from it.
+                    ' The column must stay: RowEnter, the context menu items and SaveData all read
+                    ' the full path from it.
                     objColumn.Visible = False
                     objGrid.Columns(objColumn.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft        '対象のセル内の文字列の表示位置
                 Case Else
