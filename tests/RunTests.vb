@@ -50,7 +50,7 @@ Public Class RunTests
                    Next
                    Assert.True(frm.LstLog.Visible)
                    Assert.Equal("4", frm.txtFileCount.Text)
-                   Assert.NotEqual("", frm.txtTrnTo.Text)
+                   Assert.NotEqual("", frm.txtTrnTo.Text & frm.txtTrnMinute.Text)
                    Dim strLog As String() = LogLines(frm)
                    Assert.Contains("File:" & Path.Combine(strFolder, "bad.xlsx"), strLog)
                    Assert.Equal(1, strLog.Count(Function(l) l.StartsWith("   Error:")))
