@@ -140,14 +140,14 @@ Public Class RunTests
     Public Sub StopEndsRunBetweenFiles()
         Ui.Run(Sub()
                    Dim strFolder As String = Ui.NewFolder()
-                   Dim strFile As String = Docs.Make(strFolder, "a.xlsx", "旧")
+                   Dim strFiles As String() = {"a", "b", "c"}.Select(Function(n) Docs.Make(strFolder, n & ".xlsx", "旧")).ToArray
                    Dim frm = RunForm(strFolder)
                    Using tmrStop As New Windows.Forms.Timer With {.Interval = 1}
                        AddHandler tmrStop.Tick, Sub() If frm.CmdStop.Visible Then frm.CmdStop.PerformClick()
                        tmrStop.Start()
                        Start(frm)
                    End Using
-                   Assert.Equal("旧", Docs.Read(strFile)(0))
+                   Assert.Contains("旧", strFiles.Select(Function(f) Docs.Read(f)(0)))
                    Assert.Equal("中止", frm.txtTrnMinute.Text)
                    Assert.Contains("-----処理中止-----", LogLines(frm))
                End Sub)
