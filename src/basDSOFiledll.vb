@@ -57,7 +57,7 @@ Module basDSOFiledll
 
             strCheckCode = "DSOFile.Open."
             rinfRro.strErrMsg = strCheckCode
-            objDSOFile.Open(strfile, False, DSOFile.dsoFileOpenOptions.dsoOptionDefault)
+            objDSOFile.Open(strfile, True, DSOFile.dsoFileOpenOptions.dsoOptionDefault)
 
             ' If all seven are blank, nothing is copied and strErrMsg marks the case.
             If pIn2String(objDSOFile.SummaryProperties.Title, False, "", False).Length = 0 And
@@ -92,6 +92,7 @@ Module basDSOFiledll
         Catch ex As Exception
             ' The result stays failed.
             rinfRro.strErrMsg = strCheckCode & vbTab & ex.Message
+            If objDSOFile IsNot Nothing Then objDSOFile.Close(False)
             Exit Function
         End Try
     End Function
@@ -105,7 +106,7 @@ Module basDSOFiledll
     Public Function pDSOSetFileProperty(strFile As String, ByRef infPro As pinfDSOFile) As eRetCode
         pDSOSetFileProperty = eRetCode.failed
 
-        Dim objDSOFile As DSOFile.OleDocumentPropertiesClass
+        Dim objDSOFile As DSOFile.OleDocumentPropertiesClass = Nothing
         '「性質」の「詳細設定」部分の変更には、ダイヤログでのキーワード入力が必要なため
         'キーワード部分は対象外とする。
 
@@ -205,6 +206,7 @@ Module basDSOFiledll
             pDSOSetFileProperty = eRetCode.ok
         Catch ex As Exception
             infPro.strErrMsg = strCheckCode & vbTab & ex.Message
+            If objDSOFile IsNot Nothing Then objDSOFile.Close(False)
             Exit Function
         End Try
     End Function
@@ -216,7 +218,7 @@ Module basDSOFiledll
     Public Function pDSOSetFilePropertySpace(strFile As String, ByRef infPro As pinfDSOFile) As eRetCode
         'pinfDSOFile.Stringに入っている文字列をチェックせずにすべてセットする。
         pDSOSetFilePropertySpace = eRetCode.failed
-        Dim objDSOFile As DSOFile.OleDocumentPropertiesClass
+        Dim objDSOFile As DSOFile.OleDocumentPropertiesClass = Nothing
 
         Try
             objDSOFile = New DSOFile.OleDocumentPropertiesClass()
@@ -233,6 +235,7 @@ Module basDSOFiledll
         Catch ex As Exception
             ' Only the exception text is kept, with no step name.
             infPro.strErrMsg = ex.Message
+            If objDSOFile IsNot Nothing Then objDSOFile.Close(False)
             Exit Function
         End Try
 

@@ -64,14 +64,14 @@ Public Class frmFileList
     Private Sub frmFileList_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'プロジェクトの設定の保存
 
-        GetSaveProjectSetting(basComm.eGetSave.eSave, frmPropertyChange.CmbProjectName.Name)
+        GetSaveProjectSetting(basComm.eGetSave.eSave, frmPropertyChange.CmbProjectName.Text)
 
     End Sub
 
     Private Sub frmExcelList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'プロジェクトの設定値の取得
 
-        GetSaveProjectSetting(basComm.eGetSave.eGet, frmPropertyChange.CmbProjectName.Name)
+        GetSaveProjectSetting(basComm.eGetSave.eGet, frmPropertyChange.CmbProjectName.Text)
 
 
         lblStatusMessage.Text = ""
@@ -120,8 +120,8 @@ Public Class frmFileList
         '***画面サイズのチェック***
         sizForm = Me.ClientSize
         If sizForm.Width < mMIN_WIDTH Or sizForm.Height < mMIN_HEIGHT Then
-            Me.Width = mMIN_WIDTH
-            Me.Height = mMIN_HEIGHT
+            If sizForm.Width < mMIN_WIDTH Then Me.Width = mMIN_WIDTH
+            If sizForm.Height < mMIN_HEIGHT Then Me.Height = mMIN_HEIGHT
             bolSizeSet = True
 
             sizForm = Me.ClientSize
@@ -369,7 +369,7 @@ Public Class frmFileList
             Exit Sub
         End If
 
-        If TxtSet.MaxLength = 0 Then
+        If TxtSet.Text.Length = 0 Then
             Exit Sub
         End If
 
@@ -426,6 +426,7 @@ Public Class frmFileList
         ' Returns without rebuilding when a caller has already set the flag. The columns are only
         ' built when no other grid operation is running.
         If mbolGridEventsOn = True Then
+            g.Dispose()
             Exit Sub
         End If
 
@@ -555,6 +556,7 @@ Public Class frmFileList
 
         mbolGridEventsOn = False
         mChangeData = False
+        g.Dispose()
 
     End Sub
 
@@ -773,7 +775,7 @@ Public Class frmFileList
         Call basCommForm.pControlRedrawOff(objGrid)
         objProgressBar.Visible = True
         objProgressBar.Minimum = 0
-        objProgressBar.Maximum = objGrid.RowCount - 1
+        objProgressBar.Maximum = Math.Max(objGrid.RowCount - 1, 0)
 
         Call basCommForm.pShowMessageLabel(Me, lblMessage, True, "処理中です...", 3)
 
@@ -914,7 +916,7 @@ NextRow:
         mbolGridEventsOn = True
         objProgressBar.Visible = True
         objProgressBar.Minimum = 0
-        objProgressBar.Maximum = objGrid.RowCount - 1
+        objProgressBar.Maximum = Math.Max(objGrid.RowCount - 1, 0)
 
         Call basCommForm.pShowMessageLabel(Me, lblMessage, True, "処理中です...", 3)
 

@@ -660,7 +660,10 @@ Public Class frmPropertyChange
                 End Try
                 ' If the old file cannot be removed, nothing is written and the function returns
                 ' failed.
-                If File.Exists(strFileName) Then Exit Function
+                If File.Exists(strFileName) Then
+                    Call basCommForm.pControlRedrawOn(Me)
+                    Exit Function
+                End If
             End If
 
             Dim sw As StreamWriter = New StreamWriter(strFileName)

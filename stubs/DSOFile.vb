@@ -41,9 +41,10 @@ Namespace DSOFile
 
         ''' <summary>
         ''' Reads the document's properties. A file that is neither an OLE2 file nor an OOXML
-        ''' package throws.
+        ''' package throws, and so does a read-only file opened without [ReadOnly] (for writing).
         ''' </summary>
         Public Sub Open(sfilename As String, Optional [ReadOnly] As Boolean = False, Optional Options As dsoFileOpenOptions = dsoFileOpenOptions.dsoOptionDefault)
+            If Not [ReadOnly] AndAlso New FileInfo(sfilename).IsReadOnly Then Throw New UnauthorizedAccessException("Access to the path """ & sfilename & """ is denied.")
             Dim objProps As New SummaryProperties
             Dim bytIn As Byte() = File.ReadAllBytes(sfilename)
             Using objIn As New MemoryStream(bytIn)

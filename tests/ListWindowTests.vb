@@ -65,6 +65,7 @@ Public Class ListWindowTests
                    Assert.Equal("不可", Cell(frmList, COL_変更, 2))
                    Assert.True(frmList.objGrid.Item(COL_タイトル, 2).ReadOnly)
                    Assert.False(frmList.objGrid.Item(COL_タイトル, 3).ReadOnly)
+                   Assert.Equal("題C", Cell(frmList, COL_タイトル, 3))
                    Assert.Equal({"○", ""}, {Cell(frmList, 11, 3), Cell(frmList, 11, 1)})
                    Assert.Equal(File.GetLastWriteTime(strRO), frmList.objGrid.Item(14, 3).Value)
 
@@ -91,6 +92,8 @@ Public Class ListWindowTests
                    frmList.objGrid.Item(COL_タイトル, 0).Value = "手入力"
                    Assert.Equal({"変更", ""}, {Cell(frmList, COL_変更, 0), Cell(frmList, COL_変更, 1)})
                    frmList.CmbTitle.SelectedItem = "件名"
+                   frmList.CmdSetAll.PerformClick()
+                   Assert.Equal({"件B", ""}, {Cell(frmList, COL_件名, 1), Cell(frmList, COL_変更, 1)})
                    frmList.TxtSet.Text = "一括"
                    frmList.CmdSetAll.PerformClick()
                    Assert.Equal({"変更", "変更", "不可"}, Enumerable.Range(0, 3).Select(Function(i) Cell(frmList, COL_変更, i)))
@@ -163,10 +166,16 @@ Public Class ListWindowTests
     End Sub
 
     <Fact>
-    Public Sub ConditionsPanelTicksAndSettingsComeBack()
+    Public Sub ConditionsPanelTicksAndSettingsComeBackPerProfile()
         Ui.Run(Sub()
-                   MainWith(Ui.NewFolder())
+                   Dim frm = MainWith(Ui.NewFolder())
                    Dim frmList = OpenList()
+                   ' An empty list sets and saves nothing, and the window stays usable.
+                   frmList.CmbTitle.SelectedItem = "タイトル"
+                   frmList.TxtSet.Text = "新"
+                   frmList.CmdSetAll.PerformClick()
+                   frmList.CmdSave.PerformClick()
+                   Assert.True(frmList.CmdSave.Enabled)
                    frmList.chkWhere.Checked = True
                    Assert.True(frmList.panWhere.Visible)
                    frmList.cmdCheckAll.PerformClick()
@@ -178,6 +187,11 @@ Public Class ListWindowTests
                    frmList.CmdClose.PerformClick()
                    Assert.True(frmList.IsDisposed)
 
+                   frm.CmbProjectName.Text = "別"
+                   Dim frmOther = OpenList()
+                   Assert.False(frmOther.chkWhere.Checked Or frmOther.chkMatchAuthor.Checked)
+                   frmOther.Close()
+                   frm.CmbProjectName.Text = "一覧"
                    Dim frmNext = OpenList()
                    Assert.True(frmNext.chkWhere.Checked)
                    Assert.True(frmNext.chkMatchAuthor.Checked)
