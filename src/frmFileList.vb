@@ -68,7 +68,7 @@ Public Class frmFileList
 
     End Sub
 
-    Private Sub frmExcelList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmFileList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'プロジェクトの設定値の取得
 
         GetSaveProjectSetting(basComm.eGetSave.eGet, frmPropertyChange.CmbProjectName.Text)
@@ -112,7 +112,7 @@ Public Class frmFileList
         End If
     End Sub
 
-    Private Sub frmExcelList_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub frmFileList_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim intNewBtnTop As Integer = 0
         Dim sizForm As System.Drawing.Size
         Dim bolSizeSet As Boolean = False
@@ -241,7 +241,7 @@ Public Class frmFileList
             chkWhere.BackColor = Me.BackColor
         Else
             chkWhere.BackColor = Drawing.Color.LightGreen
-            frmExcelList_Resize(sender, e)
+            frmFileList_Resize(sender, e)
         End If
 
     End Sub

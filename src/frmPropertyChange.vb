@@ -33,12 +33,12 @@ Public Class frmPropertyChange
     ''' Saves the window settings and the profile name list on every close, including the one after
     ''' CmdClose.
     ''' </summary>
-    Private Sub frmExcelHeaderFooter_FormClosing(by As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmPropertyChange_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Call basCommForm.pGetSaveFormSetting(basComm.eGetSave.eSave, Me, True)
         Call GetSetProjectNameList(basComm.eGetSave.eSave)
     End Sub
 
-    Private Sub frmExcelHeaderFooter_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmPropertyChange_Load(sender As Object, e As EventArgs) Handles Me.Load
         Call basCommForm.pGetSaveFormSetting(basComm.eGetSave.eGet, Me)
         Call SetComboBox()
         mstrPrevName = ""
@@ -69,7 +69,7 @@ Public Class frmPropertyChange
     ''' lines. Only controls with TabStop set are visited, and most controls on this form have it
     ''' off.
     ''' </summary>
-    Private Sub frmExcelTitleSet_KeyDown(by As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmPropertyChange_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter Then
             Dim bolMultiLine As Boolean = False
             If TypeOf Me.ActiveControl Is System.Windows.Forms.TextBox Then
@@ -91,7 +91,7 @@ Public Class frmPropertyChange
     ''' Only TextBoxes whose Tag is num are filtered. They accept digits, a dot and Backspace, and
     ''' every other key is dropped.
     ''' </summary>
-    Private Sub frmExcelTitleSet_KeyPress(by As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub frmPropertyChange_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         If TypeOf Me.ActiveControl Is System.Windows.Forms.TextBox Then
 
             If IsNothing(Me.ActiveControl.Tag) Then
@@ -181,7 +181,7 @@ Public Class frmPropertyChange
         Call basCommForm.pShowMessageLabel(Me, lblMessage, False, "", 3)
     End Sub
 
-    Private Sub LstFolder_DragDrop(by As Object, e As DragEventArgs) Handles LstFolder.DragDrop
+    Private Sub LstFolder_DragDrop(sender As Object, e As DragEventArgs) Handles LstFolder.DragDrop
         Dim strFolder() As String = e.Data.GetData(DataFormats.FileDrop)
         Dim fileAttr As IO.FileAttributes
         Dim strErrMsg As String = "ファイルは追加できません."
@@ -202,7 +202,7 @@ Public Class frmPropertyChange
         Application.DoEvents()
     End Sub
 
-    Private Sub LstFolder_DragEnter(by As Object, e As DragEventArgs) Handles LstFolder.DragEnter
+    Private Sub LstFolder_DragEnter(sender As Object, e As DragEventArgs) Handles LstFolder.DragEnter
         ' Without file-drop data the effect stays None, and the drop is refused.
         If Not e.Data.GetDataPresent(DataFormats.FileDrop) Then Exit Sub
         e.Effect = DragDropEffects.Copy
