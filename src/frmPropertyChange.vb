@@ -197,7 +197,7 @@ Public Class frmPropertyChange
             End If
         Next
         If intErrCount = 0 Then
-            MsgBox(strErrMsg, 16 + vbOKOnly, "確認")
+            MsgBox(strErrMsg, vbCritical + vbOKOnly, "確認")
         End If
         Application.DoEvents()
     End Sub
@@ -225,7 +225,7 @@ Public Class frmPropertyChange
         Dim intRet As MsgBoxResult = MsgBoxResult.No
         Dim strMsg As String
         strMsg = "全ての内容をクリアします."
-        intRet = MsgBox(strMsg, 32 + vbYesNo, "確認")
+        intRet = MsgBox(strMsg, vbQuestion + vbYesNo, "確認")
         If intRet = MsgBoxResult.Yes Then
             LstFolder.Items.Clear()
         End If
@@ -238,7 +238,7 @@ Public Class frmPropertyChange
             CmbProjectName.Focus()
             Exit Sub
         End If
-        Dim intRet As MsgBoxResult = MsgBox("処理を開始します.", 32 + vbYesNo, "確認")
+        Dim intRet As MsgBoxResult = MsgBox("処理を開始します.", vbQuestion + vbYesNo, "確認")
         If intRet = MsgBoxResult.Yes Then
             Call basCommForm.pShowMessageLabel(Me, lblMessage, True, "処理中です...", 3)
             ' The profile is saved before the run, so the stored settings match the ones the run
@@ -264,16 +264,16 @@ Public Class frmPropertyChange
         Dim strMes As String = ""
         If basComm.pIn2String(CmbProjectName.Text) = "" Then
             strMes = "設定名が未登録です"
-            MsgBox(strMes, 16 + vbOKOnly, "確認")
+            MsgBox(strMes, vbCritical + vbOKOnly, "確認")
         ElseIf basComm.pIn2String(CmbProjectName.Text) = mMSG_NEW Then
             strMes = "設定名が未登録です"
-            MsgBox(strMes, 16 + vbOKOnly, "確認")
+            MsgBox(strMes, vbCritical + vbOKOnly, "確認")
         ElseIf LstFolder.SelectedIndex = -1 Then
             strMes = "対象フォルダが未設定です"
-            MsgBox(strMes, 16 + vbOKOnly, "確認")
+            MsgBox(strMes, vbCritical + vbOKOnly, "確認")
         ElseIf TxtExtend.Text.Length = 0 Then
             strMes = "拡張子が未設定です"
-            MsgBox(strMes, 16 + vbOKOnly, "確認")
+            MsgBox(strMes, vbCritical + vbOKOnly, "確認")
         Else
             LstLog.Visible = False
             CmdCloseLog.Visible = False
@@ -350,7 +350,7 @@ Public Class frmPropertyChange
             System.Diagnostics.Process.Start(basFile.pAdd_PathFile(basFile.pGetExePath, "VELMELIO.pdf"))
         Catch ex As Exception
             Dim strMes As String = "指定ファイルを開けませんでした." & vbNewLine & ex.Message
-            MsgBox(strMes, 16 + vbOKOnly, "確認")
+            MsgBox(strMes, vbCritical + vbOKOnly, "確認")
         End Try
     End Sub
 
@@ -366,7 +366,7 @@ Public Class frmPropertyChange
         Dim intRet As MsgBoxResult = MsgBoxResult.No
         If CmbProjectName.Text.Length = 0 Then Exit Sub
         If CmbProjectName.Text = mMSG_NEW Then Exit Sub
-        intRet = MsgBox(strMsg, 32 + vbYesNo, "確認")
+        intRet = MsgBox(strMsg, vbQuestion + vbYesNo, "確認")
         If intRet = MsgBoxResult.No Then Exit Sub
         Call DeleteProjectSetting(basComm.pIn2String(CmbProjectName.Text))
     End Sub
@@ -419,7 +419,7 @@ Public Class frmPropertyChange
 
         If strMsg.Length > 0 Then
             ChkForm = basComm.eRetCode.failed
-            MsgBox(strMsg, 32 + vbOKOnly, "確認")
+            MsgBox(strMsg, vbQuestion + vbOKOnly, "確認")
         End If
     End Function
 
