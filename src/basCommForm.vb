@@ -60,12 +60,12 @@ Module basCommForm
     ''' Enables or disables the form's buttons. bolWaitCursor shows the wait cursor while they are
     ''' off; bolInContainers takes the buttons inside panels and group boxes too.
     ''' </summary>
-    Public Sub pEnabledCommandBoutton(objForm As Control, bolEnabled As Boolean, Optional bolWaitCursor As Boolean = False, Optional bolInContainers As Boolean = False)
+    Public Sub pEnabledCommandButton(objForm As Control, bolEnabled As Boolean, Optional bolWaitCursor As Boolean = False, Optional bolInContainers As Boolean = False)
         For Each objControl As Control In objForm.Controls
             If TypeOf objControl Is Button Then
                 objControl.Enabled = bolEnabled
             ElseIf bolInContainers AndAlso objControl.HasChildren Then
-                pEnabledCommandBoutton(objControl, bolEnabled, False, True)
+                pEnabledCommandButton(objControl, bolEnabled, False, True)
             End If
         Next
         If bolWaitCursor Then pMouseCursorWait(Not bolEnabled)

@@ -20,10 +20,10 @@ Module basDSOFiledll
     End Structure
 
     ''' <summary>
-    ''' Reads the summary properties of strfile into rinfRro. The result is ok even when all seven
+    ''' Reads the summary properties of strfile into rinfPro. The result is ok even when all seven
     ''' are blank. In that case strErrMsg reads "DSOFile.Open.All Space" and the fields stay empty.
     ''' </summary>
-    Public Function pDSOGetFileProperty(strfile As String, ByRef rinfRro As pinfDSOFile) As eRetCode
+    Public Function pDSOGetFileProperty(strfile As String, ByRef rinfPro As pinfDSOFile) As eRetCode
         pDSOGetFileProperty = eRetCode.failed
 
         Dim objDSOFile As DSOFile.OleDocumentPropertiesClass = Nothing
@@ -32,19 +32,19 @@ Module basDSOFiledll
 
         Dim strCheckCode As String = ""
         ' Cleared first so that a failed or all-blank read leaves no values from an earlier call.
-        rinfRro.strTitle = ""
-        rinfRro.strSubject = ""
-        rinfRro.strCategory = ""
-        rinfRro.strComments = ""
-        rinfRro.strAuthor = ""
-        rinfRro.strCompany = ""
-        rinfRro.strApplicationName = ""
-        rinfRro.strApplicationName = ""
+        rinfPro.strTitle = ""
+        rinfPro.strSubject = ""
+        rinfPro.strCategory = ""
+        rinfPro.strComments = ""
+        rinfPro.strAuthor = ""
+        rinfPro.strCompany = ""
+        rinfPro.strApplicationName = ""
+        rinfPro.strApplicationName = ""
 
         ' A missing file fails here, before any DSOFile object is created.
         pRetVal = pChk_File(strfile)
         If pRetVal = eRetCode.failed Then
-            rinfRro.strErrMsg = "ファイルが存在しない."
+            rinfPro.strErrMsg = "ファイルが存在しない."
             Exit Function
         End If
 
@@ -52,11 +52,11 @@ Module basDSOFiledll
             strCheckCode = "New DSOFile.OleDocumentPropertiesClass.."
             ' strErrMsg is set before each step, so after a failure the catch reports the step
             ' that stopped. After success it still holds the last step name.
-            rinfRro.strErrMsg = strCheckCode
+            rinfPro.strErrMsg = strCheckCode
             objDSOFile = New DSOFile.OleDocumentPropertiesClass()
 
             strCheckCode = "DSOFile.Open."
-            rinfRro.strErrMsg = strCheckCode
+            rinfPro.strErrMsg = strCheckCode
             objDSOFile.Open(strfile, True, DSOFile.dsoFileOpenOptions.dsoOptionDefault)
 
             ' If all seven are blank, nothing is copied and strErrMsg marks the case.
@@ -68,21 +68,21 @@ Module basDSOFiledll
                 pIn2String(objDSOFile.SummaryProperties.Company, False, "", False).Length = 0 And
                 pIn2String(objDSOFile.SummaryProperties.ApplicationName, False, "", False).Length = 0 Then
                 strCheckCode = "DSOFile.Open.All Space"
-                rinfRro.strErrMsg = strCheckCode
+                rinfPro.strErrMsg = strCheckCode
             Else
                 strCheckCode = "DSOFile.Open.Get Properties"
-                rinfRro.strTitle = pIn2String(objDSOFile.SummaryProperties.Title, False, "", False)
-                rinfRro.strSubject = pIn2String(objDSOFile.SummaryProperties.Subject, False, "", False)
-                rinfRro.strCategory = pIn2String(objDSOFile.SummaryProperties.Category, False, "", False)
-                rinfRro.strComments = pIn2String(objDSOFile.SummaryProperties.Comments, False, "", False)
-                rinfRro.strAuthor = pIn2String(objDSOFile.SummaryProperties.Author, False, "", False)
-                rinfRro.strCompany = pIn2String(objDSOFile.SummaryProperties.Company, False, "", False)
-                rinfRro.strApplicationName = pIn2String(objDSOFile.SummaryProperties.ApplicationName, False, "", False)
+                rinfPro.strTitle = pIn2String(objDSOFile.SummaryProperties.Title, False, "", False)
+                rinfPro.strSubject = pIn2String(objDSOFile.SummaryProperties.Subject, False, "", False)
+                rinfPro.strCategory = pIn2String(objDSOFile.SummaryProperties.Category, False, "", False)
+                rinfPro.strComments = pIn2String(objDSOFile.SummaryProperties.Comments, False, "", False)
+                rinfPro.strAuthor = pIn2String(objDSOFile.SummaryProperties.Author, False, "", False)
+                rinfPro.strCompany = pIn2String(objDSOFile.SummaryProperties.Company, False, "", False)
+                rinfPro.strApplicationName = pIn2String(objDSOFile.SummaryProperties.ApplicationName, False, "", False)
                 ' Every "Microsoft" is removed, case-sensitive, so "Microsoft Office Word" becomes
                 ' " Office Word" with a leading space.
-                If InStr(rinfRro.strApplicationName, "Microsoft") > 0 Then
+                If InStr(rinfPro.strApplicationName, "Microsoft") > 0 Then
                     'Wordではアプリケーション名が別になっている。
-                    rinfRro.strApplicationName = Replace(rinfRro.strApplicationName, "Microsoft", "")
+                    rinfPro.strApplicationName = Replace(rinfPro.strApplicationName, "Microsoft", "")
                 End If
             End If
             pDSOGetFileProperty = eRetCode.ok
@@ -91,7 +91,7 @@ Module basDSOFiledll
             objDSOFile.Close(False)
         Catch ex As Exception
             ' The result stays failed.
-            rinfRro.strErrMsg = strCheckCode & vbTab & ex.Message
+            rinfPro.strErrMsg = strCheckCode & vbTab & ex.Message
             If objDSOFile IsNot Nothing Then objDSOFile.Close(False)
             Exit Function
         End Try

@@ -29,7 +29,7 @@ Partial Class frmFileList
         Me.objMenuOpenFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.objMenuOpenFolder = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.objMenuProoerty = New System.Windows.Forms.ToolStripMenuItem()
+        Me.objMenuProperty = New System.Windows.Forms.ToolStripMenuItem()
         Me.CmdReload = New System.Windows.Forms.Button()
         Me.CmdClose = New System.Windows.Forms.Button()
         Me.CmdSave = New System.Windows.Forms.Button()
@@ -87,7 +87,7 @@ Partial Class frmFileList
         '
         'objMenu
         '
-        Me.objMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.objMenuOpenFile, Me.objMenuOpenFolder, Me.ToolStripMenuItem1, Me.objMenuProoerty})
+        Me.objMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.objMenuOpenFile, Me.objMenuOpenFolder, Me.ToolStripMenuItem1, Me.objMenuProperty})
         Me.objMenu.Name = "objMenu"
         Me.objMenu.Size = New System.Drawing.Size(192, 76)
         '
@@ -108,11 +108,11 @@ Partial Class frmFileList
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(188, 6)
         '
-        'objMenuProoerty
+        'objMenuProperty
         '
-        Me.objMenuProoerty.Name = "objMenuProoerty"
-        Me.objMenuProoerty.Size = New System.Drawing.Size(191, 22)
-        Me.objMenuProoerty.Text = "ファイル・プロパティを確認"
+        Me.objMenuProperty.Name = "objMenuProperty"
+        Me.objMenuProperty.Size = New System.Drawing.Size(191, 22)
+        Me.objMenuProperty.Text = "ファイル・プロパティを確認"
         '
         'CmdReload
         '
@@ -567,7 +567,7 @@ Partial Class frmFileList
     Friend WithEvents ChkDateUpdate As System.Windows.Forms.CheckBox
     Friend WithEvents CmdStop As System.Windows.Forms.Button
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents objMenuProoerty As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents objMenuProperty As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents chkWhere As System.Windows.Forms.CheckBox
     Friend WithEvents TxtCompany As System.Windows.Forms.TextBox
     Friend WithEvents TxtAuthor As System.Windows.Forms.TextBox

@@ -176,7 +176,7 @@ Public Class frmFileList
 
     Private Sub CmdSave_Click(sender As System.Object, e As System.EventArgs) Handles CmdSave.Click
 
-        Call basCommForm.pEnabledCommandBoutton(Me, False, False, True)
+        Call basCommForm.pEnabledCommandButton(Me, False, False, True)
         CmdStop.Visible = True
         CmdStop.Enabled = True
         ' Cleared before each run so a stop from an earlier run does not end this one at its first
@@ -185,7 +185,7 @@ Public Class frmFileList
 
         Call SaveData()
 
-        Call basCommForm.pEnabledCommandBoutton(Me, True, False, True)
+        Call basCommForm.pEnabledCommandButton(Me, True, False, True)
         CmdStop.Visible = False
         CmdStop.Enabled = False
     End Sub
@@ -348,7 +348,7 @@ Public Class frmFileList
         pOpenExplorer(strTemp)
     End Sub
 
-    Private Sub objMenuProoerty_Click(sender As Object, e As EventArgs) Handles objMenuProoerty.Click
+    Private Sub objMenuProperty_Click(sender As Object, e As EventArgs) Handles objMenuProperty.Click
         'ファイルプロパティを開く
         If lblStatusMessage.Text.Length = 0 Then
             Exit Sub
@@ -589,7 +589,7 @@ Public Class frmFileList
         Dim typCurr As basFile.pinfFile = New basFile.pinfFile
         Dim typFiles() As basFile.pinfFile = Nothing
 
-        Dim lngExtend As String = frmPropertyChange.TxtExtend.Text
+        Dim strExtend As String = frmPropertyChange.TxtExtend.Text
         Dim dblTotalBytes As Double = 0.0 ' このフォルダとサブフォルダの総 byte 数を保存する
 
         Dim lngRow As Integer = 0
@@ -599,7 +599,7 @@ Public Class frmFileList
         Dim strReadOnly As String = ""                              '読取専用
         Dim bolFolderSub As Boolean = frmPropertyChange.ChkFolderSub.Checked  'サブフォルダの処理も同時に実施
 
-        Call basCommForm.pEnabledCommandBoutton(Me, False, False, True)
+        Call basCommForm.pEnabledCommandButton(Me, False, False, True)
         mbolGridEventsOn = True
         Call basCommForm.pShowMessageLabel(Me, lblMessage, True, "ファイル一覧の作成中です...", 3)
         Call basCommForm.pControlRedrawOff(objGrid)
@@ -621,7 +621,7 @@ Public Class frmFileList
             strFiles = New List(Of String)
 
             '選択されているフォルダ内のファイル一覧を取得
-            lngRetCode = pGetPath2FileFullNameListNetEnumerateFiles(CStr(frmPropertyChange.LstFolder.Items.Item(i)), strFiles, dblTotalBytes, bolFolderSub, lngExtend, False, True, lblMessage, DateTime.MinValue)
+            lngRetCode = pGetPath2FileFullNameListNetEnumerateFiles(CStr(frmPropertyChange.LstFolder.Items.Item(i)), strFiles, dblTotalBytes, bolFolderSub, strExtend, False, True, lblMessage, DateTime.MinValue)
 
             '*****次
             If lngRetCode = basComm.eRetCode.failed Then
@@ -742,7 +742,7 @@ Public Class frmFileList
         mbolGridEventsOn = False
         Call basCommForm.pControlRedrawOn(objGrid)
 
-        Call basCommForm.pEnabledCommandBoutton(Me, True, False, True)
+        Call basCommForm.pEnabledCommandButton(Me, True, False, True)
         Call basCommForm.pShowMessageLabel(Me, lblMessage, False, "", 3)
     End Sub
     

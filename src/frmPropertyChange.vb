@@ -862,7 +862,7 @@ Public Class frmPropertyChange
         Dim intFileNoChk As Integer = 0
 
         ' The buttons and the tagged check boxes stay disabled until the end of this method.
-        Call basCommForm.pEnabledCommandBoutton(Me, False, False)
+        Call basCommForm.pEnabledCommandButton(Me, False, False)
         Call EnabledControl(False)
 
         CmdStop.Visible = True
@@ -1079,7 +1079,7 @@ ErrExit1:
         objProgressBar.Minimum = 0
         objProgressBar.Maximum = 0
         objProgressBar.Visible = False
-        Call basCommForm.pEnabledCommandBoutton(Me, True, False)
+        Call basCommForm.pEnabledCommandButton(Me, True, False)
         Call EnabledControl(True)
         LstLog.BringToFront()
         LstLog.Visible = True

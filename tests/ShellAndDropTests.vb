@@ -21,7 +21,7 @@ Public Class ShellAndDropTests
                        frmList.Show()
                        Application.DoEvents()
                        frmList.objGrid.CurrentCell = frmList.objGrid.Item(3, 1)
-                       frmList.objMenuProoerty.PerformClick()
+                       frmList.objMenuProperty.PerformClick()
                        frmList.objMenuOpenFolder.PerformClick()
                        frmList.Close()
                    Finally
