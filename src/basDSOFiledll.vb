@@ -39,7 +39,6 @@ Module basDSOFiledll
         rinfPro.strAuthor = ""
         rinfPro.strCompany = ""
         rinfPro.strApplicationName = ""
-        rinfPro.strApplicationName = ""
 
         ' A missing file fails here, before any DSOFile object is created.
         pRetVal = pChk_File(strfile)

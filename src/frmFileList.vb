@@ -330,7 +330,7 @@ Public Class frmFileList
             Process.Start(objGrid.Item(COL_FILEFULL, objGrid.CurrentCell.RowIndex).Value)
 
         Catch ex As Exception
-            Dim strMSG As String = ("指定ファイルを開けませんでした." & vbCrLf & ex.Message)
+            Dim strMSG As String = "指定ファイルを開けませんでした." & vbCrLf & ex.Message
             MsgBox(strMSG, MsgBoxStyle.Critical, "確認")
         End Try
     End Sub
@@ -587,7 +587,6 @@ Public Class frmFileList
         Dim j As Integer = 0
         Dim strFiles As List(Of String) = New List(Of String)
         Dim typCurr As basFile.pinfFile = New basFile.pinfFile
-        Dim typFiles() As basFile.pinfFile = Nothing
 
         Dim strExtend As String = frmPropertyChange.TxtExtend.Text
         Dim dblTotalBytes As Double = 0.0 ' このフォルダとサブフォルダの総 byte 数を保存する
@@ -737,7 +736,7 @@ Public Class frmFileList
 
         lblStatusMessage.Text = ""
         ' For example, 1234 rows shows "1,234 ファイル".
-        lblNum.Text = Format(objGrid.RowCount, "#,##0") & (" ファイル")
+        lblNum.Text = Format(objGrid.RowCount, "#,##0") & " ファイル"
 
         mbolGridEventsOn = False
         Call basCommForm.pControlRedrawOn(objGrid)
@@ -787,7 +786,7 @@ Public Class frmFileList
             ' check.
             If tmp = mMSG_変更 Then
                 '変更対象なら処理実行
-                lblStatusMessage.Text = objGrid.Item(COL_FILEFULL, i).Value & ("を処理中です...")
+                lblStatusMessage.Text = objGrid.Item(COL_FILEFULL, i).Value & "を処理中です..."
 
                 '処理実行
                 strFilePathName = CStr(objGrid.Item(COL_FILEFULL, i).Value)
@@ -934,7 +933,7 @@ NextRow:
             End If
 
             '入力された値をセット.
-            objGrid.Item(c, i).Value() = strSet
+            objGrid.Item(c, i).Value = strSet
 
             '行の装飾
             objGrid.Item(COL_変更, i).Value = mMSG_変更
@@ -1064,12 +1063,12 @@ NextRow:
                     objFile.WriteLine("# File Make Date:" & Format(Now(), "yyyy/MM/dd HH:mm:ss"))
                     objFile.WriteLine("------------------------------------------------------")
                     objFile.WriteLine("CheckWhere:" & chkWhere.Checked.ToString)
-                    objFile.WriteLine("FilePropertyTitle:" & TxtTitle.Text.ToString)
-                    objFile.WriteLine("FilePropertySubject:" & TxtSubject.Text.ToString)
-                    objFile.WriteLine("FileProperCategory:" & TxtCategory.Text.ToString)
-                    objFile.WriteLine("FilePropertyComments:" & TxtComments.Text.ToString)
-                    objFile.WriteLine("FilePropertyAuthor:" & TxtAuthor.Text.ToString)
-                    objFile.WriteLine("FilePropertyCompany:" & TxtCompany.Text.ToString)
+                    objFile.WriteLine("FilePropertyTitle:" & TxtTitle.Text)
+                    objFile.WriteLine("FilePropertySubject:" & TxtSubject.Text)
+                    objFile.WriteLine("FileProperCategory:" & TxtCategory.Text)
+                    objFile.WriteLine("FilePropertyComments:" & TxtComments.Text)
+                    objFile.WriteLine("FilePropertyAuthor:" & TxtAuthor.Text)
+                    objFile.WriteLine("FilePropertyCompany:" & TxtCompany.Text)
 
                     objFile.WriteLine("CheckTitle:" & chkMatchTitle.Checked.ToString)
                     objFile.WriteLine("CheckSubject:" & chkMatchSubject.Checked.ToString)

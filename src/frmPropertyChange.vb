@@ -11,7 +11,6 @@ Public Class frmPropertyChange
     Private mbolEvents As Boolean = False
     Private mbolEventsComBoBox As Boolean = False
     Private mretCode As basComm.eRetCode = basComm.eRetCode.failed
-    Private mSPACE100 As String = Space(100)
     Private mbolStop As Boolean = False
     Private Enum mExtend
         eExcel = 1
@@ -27,7 +26,6 @@ Public Class frmPropertyChange
     ''' A combo entry that starts a blank profile. It is never saved as a profile name.
     ''' </summary>
     Private Const mMSG_NEW As String = "<新規設定>"
-    Private Const mMSG_SPACE As String = ""
 
     ''' <summary>
     ''' Saves the window settings and the profile name list on every close, including the one after
@@ -674,24 +672,24 @@ Public Class frmPropertyChange
                 sw.WriteLine("FileReadOnly:" & ChkReadOnly.Checked.ToString)
                 sw.WriteLine("FolderSub:" & ChkFolderSub.Checked.ToString)
                 sw.WriteLine("PutLogProoerty:" & chkLogPutProperty.Checked.ToString)
-                sw.WriteLine("Extend:" & TxtExtend.Text.ToString)
+                sw.WriteLine("Extend:" & TxtExtend.Text)
                 sw.WriteLine("FileProperty:" & ChkFileProperty.Checked.ToString)
-                sw.WriteLine("FilePropertyTitle:" & TxtTitle.Text.ToString)
-                sw.WriteLine("FilePropertySubject:" & TxtSubject.Text.ToString)
-                sw.WriteLine("FileProperCategory:" & TxtCategory.Text.ToString)
-                sw.WriteLine("FilePropertyComments:" & TxtComments.Text.ToString)
-                sw.WriteLine("FilePropertyAuthor:" & TxtAuthor.Text.ToString)
-                sw.WriteLine("FilePropertyCompany:" & TxtCompany.Text.ToString)
+                sw.WriteLine("FilePropertyTitle:" & TxtTitle.Text)
+                sw.WriteLine("FilePropertySubject:" & TxtSubject.Text)
+                sw.WriteLine("FileProperCategory:" & TxtCategory.Text)
+                sw.WriteLine("FilePropertyComments:" & TxtComments.Text)
+                sw.WriteLine("FilePropertyAuthor:" & TxtAuthor.Text)
+                sw.WriteLine("FilePropertyCompany:" & TxtCompany.Text)
                 sw.WriteLine("SpaceSet:" & ChkSpaceSet.Checked.ToString)
                 sw.WriteLine("DateUpdate:" & ChkFileDate.Checked.ToString)
                 sw.WriteLine("SetDateInput:" & rdoDateInput.Checked.ToString)
                 sw.WriteLine("SetDateNow:" & rdoDateNow.Checked.ToString)
-                sw.WriteLine("SetDateInputCreate:" & TxtYMDCreate.Text.ToString)
-                sw.WriteLine("SetDateInputUpdate:" & TxtYMDUpDate.Text.ToString)
-                sw.WriteLine("Trn_From:" & txtTrnFrom.Text.ToString)
-                sw.WriteLine("Trn_To:" & txtTrnTo.Text.ToString)
-                sw.WriteLine("Trn_Minute:" & txtTrnMinute.Text.ToString)
-                sw.WriteLine("FileCount:" & txtFileCount.Text.ToString)
+                sw.WriteLine("SetDateInputCreate:" & TxtYMDCreate.Text)
+                sw.WriteLine("SetDateInputUpdate:" & TxtYMDUpDate.Text)
+                sw.WriteLine("Trn_From:" & txtTrnFrom.Text)
+                sw.WriteLine("Trn_To:" & txtTrnTo.Text)
+                sw.WriteLine("Trn_Minute:" & txtTrnMinute.Text)
+                sw.WriteLine("FileCount:" & txtFileCount.Text)
                 sw.Close()
             Catch ex As Exception
             End Try
@@ -829,23 +827,16 @@ Public Class frmPropertyChange
         Dim strErrMsg As String = ""    'エラーメッセージ
         Dim intNo As Integer = 0
         Dim intNoChk As Integer = 0
-        Dim intFileCount As Integer = 0 '対象件数
-        Dim objLstFiles() As basFile.pinfFile = Nothing
         Dim strExtend As String = basComm.pIn2String(TxtExtend.Text)
         Dim dblCount As Double = 0
-        Dim strExts() As String = Nothing
-        Dim intExtIdx As Integer = -1
-        Dim bolExt As Boolean = False
-        Dim intLstLogCount As Integer = 0
         Dim objDSOFileTmp As New basDSOFiledll.pinfDSOFile          'ファイルプロパティ用
         Dim objDSOFile1 As New basDSOFiledll.pinfDSOFile          'ファイルプロパティ用
         Dim objFile As New basFile.pinfFile
         Dim bolFileReadOnly As Boolean = ChkReadOnly.Checked            '強制修正フラグ
         Dim bolReadOnly As Boolean = False                              '読み取り専用処理解除フラグ
-        Dim bolFileDate As Boolean = ChkFileDate.Checked                    '日付変更フラグ
         Dim bolFileProperty As Boolean = ChkFileProperty.Checked            'プロパティー変更フラグ
         Dim bolSetFileDate As Boolean = False
-        Dim bolFileDate_Date As Boolean = ChkFileDate.Checked
+        Dim bolFileDate_Date As Boolean = ChkFileDate.Checked               '日付変更フラグ
         Dim bolFileDate_DateNow As Boolean = rdoDateNow.Checked             '当日日付
         Dim strDateNow As String = Format(Now(), "yyyy/MM/dd")     '更新日付
         Dim dtDateTrnFrom As Date = Now()
@@ -874,7 +865,6 @@ Public Class frmPropertyChange
         ' sets it during DoEvents.
         mbolStop = False
 
-        ReDim strExts(0)
         objProgressBar.Visible = True
         Application.DoEvents()
         Call pAddListBoxItem("処理の開始:" & CmbProjectName.Text & "  " & Format(Now(), "hh:mm:ss"), LstLog, True, , True)
@@ -1037,7 +1027,6 @@ NextFolder1:
                         objFile.DateAccess = Date.MinValue
                         If basComm.pIsDate(TxtYMDCreate.Text, True) Then objFile.DateCreate = CDate(TxtYMDCreate.Text)
                         If basComm.pIsDate(TxtYMDUpDate.Text, True) Then objFile.DateWrite = CDate(TxtYMDUpDate.Text)
-                        objFile.DateAccess = objFile.DateAccess
                         pRetVal = basFile.pSetFile2FileDateTimeInfo(strFileFull, objFile)
                     End If
                 End If
