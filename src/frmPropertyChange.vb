@@ -9,7 +9,7 @@ Public Class frmPropertyChange
     Private mbolShown As Boolean = False
     Private mstrPrevName As String = ""
     Private mbolEvents As Boolean = False
-    Private mbolEventsComBoBox As Boolean = False
+    Private mbolEventsComboBox As Boolean = False
     Private mretCode As basComm.eRetCode = basComm.eRetCode.failed
     Private mbolStop As Boolean = False
     Private Enum mExtend
@@ -154,7 +154,7 @@ Public Class frmPropertyChange
     Private Sub CmbProjectName_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmbProjectName.SelectedIndexChanged
         ' Returns at once while a profile is being loaded or the list rebuilt, so those changes do
         ' not start another save and load.
-        If mbolEventsComBoBox Then Exit Sub
+        If mbolEventsComboBox Then Exit Sub
         Call basCommForm.pShowMessageLabel(Me, lblMessage, True, "設定を読み込み中です...", 3)
         ' The form still holds the previous profile here, so it is saved under that name before
         ' the new one is loaded. Unsaved edits are kept with the old name.
@@ -169,12 +169,12 @@ Public Class frmPropertyChange
             Case mMSG_NEW : Call SetDefault() : mstrPrevName = ""
             Case Else
                 '--比較確認時にも呼ばれる
-                mbolEventsComBoBox = True
+                mbolEventsComboBox = True
                 GetSaveProjectSetting(basComm.eGetSave.eGet, CmbProjectName.Text)
                 ' mstrPrevName is set after the load, because the SetDefault call inside the load
                 ' clears it.
                 mstrPrevName = CmbProjectName.Text
-                mbolEventsComBoBox = False
+                mbolEventsComboBox = False
         End Select
         Call basCommForm.pShowMessageLabel(Me, lblMessage, False, "", 3)
     End Sub
@@ -459,7 +459,7 @@ Public Class frmPropertyChange
             ' The flag stops SelectedIndexChanged from running while the text and the item change.
             ' Otherwise the handler would save the form under mstrPrevName, which can recreate the
             ' folder just removed.
-            mbolEventsComBoBox = True
+            mbolEventsComboBox = True
             '--初期値
             CmbProjectName.Text = ""
 
@@ -467,7 +467,7 @@ Public Class frmPropertyChange
             CmbProjectName.Items.Remove(strName)
             SetDefault()
             mstrPrevName = ""
-            mbolEventsComBoBox = False
+            mbolEventsComboBox = False
 
             DeleteProjectSetting = basComm.eRetCode.ok
 
@@ -537,9 +537,9 @@ Public Class frmPropertyChange
     Private Sub SetComboBox()
         ' Suppresses the SelectedIndexChanged raised when the list sets index 0, so building the
         ' list neither saves nor loads a profile.
-        mbolEventsComBoBox = True
+        mbolEventsComboBox = True
         Call GetSetProjectNameList(basComm.eGetSave.eGet)
-        mbolEventsComBoBox = False
+        mbolEventsComboBox = False
     End Sub
 
     Private Function GetSaveProjectSetting(bolGet As basComm.eGetSave, strPrjName As String) As basComm.eRetCode
@@ -789,7 +789,7 @@ Public Class frmPropertyChange
                 Catch ex As Exception
                 End Try
             End If
-            ' Selecting index 0 raises SelectedIndexChanged. The caller sets mbolEventsComBoBox
+            ' Selecting index 0 raises SelectedIndexChanged. The caller sets mbolEventsComboBox
             ' first, so that handler returns at once.
             CmbProjectName.SelectedIndex = 0
         Else

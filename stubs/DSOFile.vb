@@ -43,10 +43,10 @@ Namespace DSOFile
         ''' Reads the document's properties. A file that is neither an OLE2 file nor an OOXML
         ''' package throws, and so does a read-only file opened without [ReadOnly] (for writing).
         ''' </summary>
-        Public Sub Open(sfilename As String, Optional [ReadOnly] As Boolean = False, Optional Options As dsoFileOpenOptions = dsoFileOpenOptions.dsoOptionDefault)
-            If Not [ReadOnly] AndAlso New FileInfo(sfilename).IsReadOnly Then Throw New UnauthorizedAccessException("Access to the path """ & sfilename & """ is denied.")
+        Public Sub Open(strFile As String, Optional [ReadOnly] As Boolean = False, Optional Options As dsoFileOpenOptions = dsoFileOpenOptions.dsoOptionDefault)
+            If Not [ReadOnly] AndAlso New FileInfo(strFile).IsReadOnly Then Throw New UnauthorizedAccessException("Access to the path """ & strFile & """ is denied.")
             Dim objProps As New SummaryProperties
-            Dim bytIn As Byte() = File.ReadAllBytes(sfilename)
+            Dim bytIn As Byte() = File.ReadAllBytes(strFile)
             Using objIn As New MemoryStream(bytIn)
                 If POIFSFileSystem.HasPOIFSHeader(bytIn) Then
                     Dim objDoc As New HPSFPropertiesOnlyDocument(New POIFSFileSystem(objIn))
@@ -77,7 +77,7 @@ Namespace DSOFile
                     End Try
                 End If
             End Using
-            mstrFile = sfilename
+            mstrFile = strFile
             mbolReadOnly = [ReadOnly]
             mobjProps = objProps
         End Sub

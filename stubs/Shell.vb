@@ -8,12 +8,12 @@ Public Class ShellApplication
     ''' <summary>
     ''' Explorer on the folder.
     ''' </summary>
-    Public Sub Explore(vDir As Object)
-        Console.WriteLine("Shell.Application: Explore " & vDir)
+    Public Sub Explore(objFolder As Object)
+        Console.WriteLine("Shell.Application: Explore " & objFolder)
     End Sub
 
-    Public Function [NameSpace](vDir As Object) As ShellFolder
-        Return New ShellFolder(CStr(vDir))
+    Public Function [NameSpace](objFolder As Object) As ShellFolder
+        Return New ShellFolder(CStr(objFolder))
     End Function
 End Class
 
@@ -24,8 +24,8 @@ Public Class ShellFolder
         mstrFolder = strFolder
     End Sub
 
-    Public Function ParseName(bName As String) As ShellFolderItem
-        Return New ShellFolderItem(Path.Combine(mstrFolder, bName))
+    Public Function ParseName(strName As String) As ShellFolderItem
+        Return New ShellFolderItem(Path.Combine(mstrFolder, strName))
     End Function
 End Class
 
@@ -36,7 +36,7 @@ Public Class ShellFolderItem
         mstrPath = strPath
     End Sub
 
-    Public Sub InvokeVerb(vVerb As Object)
-        Console.WriteLine("Shell.Application: " & CStr(vVerb) & " " & mstrPath)
+    Public Sub InvokeVerb(objVerb As Object)
+        Console.WriteLine("Shell.Application: " & CStr(objVerb) & " " & mstrPath)
     End Sub
 End Class
